@@ -1187,6 +1187,49 @@ Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' 選択行の日について、ComboBox1～ComboBox4で指定した時間内の稼働・停止・段取り時間を求める。
+    ''' 各レコードは次に記録のある時刻まで続く。行もデータもないときは3つとも0になる。
+    ''' </summary>
+    Private Sub rangeTime()
+        range_operatingTime = TimeSpan.Parse(0)
+        range_offTime = TimeSpan.Parse(0)
+        range_changeTime = TimeSpan.Parse(0)
+
+        If DataGridView2.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
+        Dim data As CSV_Data = csvdata_container.csvdata(DataGridView2.CurrentRow.Index)
+        If data.time(0) = DateTime.MinValue Then
+            Exit Sub
+        End If
+
+        startTime = data.time(0).Date.AddHours(ComboBox1.Text).AddMinutes(ComboBox2.Text)
+        endTime = data.time(0).Date.AddHours(ComboBox3.Text).AddMinutes(ComboBox4.Text)
+
+        Dim last As Integer = -1
+        For i As Integer = 0 To MAX_DATA_SIZE
+            '一度も記録されていない枠(DateTime.MinValue)は飛ばす
+            If data.time(i) = DateTime.MinValue Then
+                Continue For
+            End If
+            If last >= 0 Then
+                Dim fromTime As DateTime = If(data.time(last) > startTime, data.time(last), startTime)
+                Dim toTime As DateTime = If(data.time(i) < endTime, data.time(i), endTime)
+                If toTime > fromTime Then
+                    If data.state(last) = "稼働中" Then
+                        range_operatingTime = range_operatingTime + (toTime - fromTime)
+                    ElseIf data.state(last) = "停止中" Then
+                        range_offTime = range_offTime + (toTime - fromTime)
+                    ElseIf data.state(last) = "段取り中" Then
+                        range_changeTime = range_changeTime + (toTime - fromTime)
+                    End If
+                End If
+            End If
+            last = i
+        Next
+    End Sub
+
     Private Sub DataGridView2_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellClick
         rangeTime()
 
