@@ -518,7 +518,7 @@ Public Class Form1
         Loop
 
 
-        csvdata_container.add_csvdata(totalrowcount + 1, dTimeList, stateTimeList)
+        csvdata_container.add_csvdata(MAX_DATA_SIZE + 1, dTimeList, stateTimeList)
 
         Dim sigma_onTime As TimeSpan
         Dim sigma_offTime As TimeSpan
@@ -1501,7 +1501,7 @@ Public Class Form1
         csvdata_container.csvdata(row_num) = New CSV_Data(MAX_DATA_SIZE)
         '消されたセルより上の順にcsvdata_containerの値を1は大きくする
         For i As Integer = 0 To csvdata_container.size - 1
-            csvdata_container.csvdata(row_num + 1) = csvdata_container.csvdata(row_num + i + 1)
+            csvdata_container.csvdata(row_num + i) = csvdata_container.csvdata(row_num + i + 1)
         Next
 
         csvdata_container.csvdata(csvdata_container.size) = New CSV_Data(MAX_DATA_SIZE)
