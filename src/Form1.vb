@@ -1476,7 +1476,7 @@ Public Class Form1
             End If
         Next
         Chart1.Annotations.Remove(rangeTimeAnnotation(DataGridView2.Rows.Count - 1)) 'グラフの範囲指定の消去
-        DataGridView2.Rows.RemoveAt(row_num)
+        DisplayTBL.Rows.RemoveAt(row_num)
         ' DisplayTBL lists files oldest first, but ChartTimeTBL and ChartStateTBL hold them newest
         ' first. Grid row r is therefore chart row Count - r - 1. With 3 rows, grid row 0 is chart
         ' row 2.
