@@ -47,13 +47,19 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>Writes what is drawn to the file, as JPEG or PNG.</summary>
         Public Sub SaveImage(fileName As String, format As ChartImageFormat)
-            Using image As New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1))
-                Using g As Graphics = Graphics.FromImage(image)
-                    Draw(g, New Rectangle(0, 0, image.Width, image.Height))
-                End Using
+            Using image As Bitmap = Render()
                 image.Save(fileName, If(format = ChartImageFormat.Png, ImageFormat.Png, ImageFormat.Jpeg))
             End Using
         End Sub
+
+        ''' <summary>The chart as it is drawn on screen, as a picture of its own size.</summary>
+        Friend Function Render() As Bitmap
+            Dim image As New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1))
+            Using g As Graphics = Graphics.FromImage(image)
+                Draw(g, New Rectangle(0, 0, image.Width, image.Height))
+            End Using
+            Return image
+        End Function
 
         Friend Sub Draw(g As Graphics, bounds As Rectangle)
             g.FillRectangle(Brushes.White, bounds)
@@ -90,7 +96,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
             Dim area As ChartArea = ChartAreas(0)
             Dim minimum As Double = If(Double.IsNaN(area.AxisY.Minimum), 0, area.AxisY.Minimum)
-            Dim maximum As Double = If(Double.IsNaN(area.AxisY.Maximum), If(dataMax > minimum, dataMax, minimum + 1), area.AxisY.Maximum)
+            Dim maximum As Double = If(Double.IsNaN(area.AxisY.Maximum), If(dataMax > minimum, dataMax * If(kind = SeriesChartType.StackedBar100, 1, 1.05), minimum + 1), area.AxisY.Maximum)
             If maximum <= minimum Then maximum = minimum + 1
 
             Dim labels(Math.Max(categoryCount - 1, 0)) As String
@@ -185,15 +191,16 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         Private Sub DrawLines(g As Graphics, plot As RectangleF, drawn As List(Of Series), valueAt As Func(Of Double, Single))
             Dim xs = drawn.SelectMany(Function(s) s.Points).Select(Function(p) p.XValue).ToList()
-            Dim low As Double = xs.Min(), high As Double = xs.Max()
-            If high = low Then
-                low -= 1
-                high += 1
-            End If
-            Dim labelFormat As New StringFormat With {.Alignment = StringAlignment.Far}
+            Dim first As Double = xs.Min(), last As Double = xs.Max()
+            ' A little room on both sides, so that the first and last points show whole.
+            Dim pad As Double = If(last = first, 1, (last - first) * 0.05)
+            Dim low As Double = first - pad, high As Double = last + pad
+            Dim labelFormat As New StringFormat With {.Alignment = StringAlignment.Center}
             g.ResetClip()
-            g.DrawString(Date.FromOADate(low).ToShortDateString(), Font, Brushes.Black, plot.Left, plot.Bottom + 2)
-            g.DrawString(Date.FromOADate(high).ToShortDateString(), Font, Brushes.Black, New RectangleF(plot.Left, plot.Bottom + 2, plot.Width, Font.Height + 2), labelFormat)
+            For Each x As Double In {first, last}
+                Dim center As Single = CSng(plot.Left + (x - low) / (high - low) * plot.Width)
+                g.DrawString(Date.FromOADate(x).ToShortDateString(), Font, Brushes.Black, New RectangleF(center - 50, plot.Bottom + 2, 100, Font.Height + 2), labelFormat)
+            Next
             g.SetClip(plot)
             For Each s As Series In drawn
                 Dim corners = s.Points.Select(Function(p) New PointF(CSng(plot.Left + (p.XValue - low) / (high - low) * plot.Width), valueAt(p.YValues(0)))).ToArray()
@@ -224,12 +231,13 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             AddHandler PrintDocument.PrintPage, AddressOf PrintPage
         End Sub
 
+        ''' <summary>The page is the drawn chart, made smaller where it is wider or taller than the margins.</summary>
         Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
-            Dim page As Rectangle = e.MarginBounds
-            Dim scale As Single = Math.Min(1.0F, Math.Min(page.Width / Math.Max(chart.Width, 1), page.Height / Math.Max(chart.Height, 1)))
-            e.Graphics.TranslateTransform(page.Left, page.Top)
-            e.Graphics.ScaleTransform(scale, scale)
-            chart.Draw(e.Graphics, New Rectangle(0, 0, chart.Width, chart.Height))
+            Using image As Bitmap = chart.Render()
+                Dim page As Rectangle = e.MarginBounds
+                Dim scale As Single = Math.Min(1.0F, Math.Min(page.Width / image.Width, page.Height / image.Height))
+                e.Graphics.DrawImage(image, page.Left, page.Top, image.Width * scale, image.Height * scale)
+            End Using
         End Sub
 
         Public Sub PageSetup()
@@ -239,9 +247,13 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Public Sub PrintPreview()
+            ' Mono's preview leaves its own controller on the document, which would keep later prints
+            ' from the printer.
+            Dim controller As PrintController = PrintDocument.PrintController
             Using dialog As New PrintPreviewDialog With {.Document = PrintDocument}
                 dialog.ShowDialog()
             End Using
+            PrintDocument.PrintController = controller
         End Sub
 
         Public Sub Print(showPrintDialog As Boolean)
