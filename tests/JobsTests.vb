@@ -66,11 +66,10 @@ Public Class JobsTests
     <Fact>
     Public Sub SplitFilesLoadAsOneDayAfterAFileThatDoesNotFollowOn()
         Dim main As Form1 = OpenMainWindow()
-        Dim first As String = WriteCsv("LINE-C", "26/12/03(Thu) 00:00:00,稼働中,06:00:00", "26/12/03(Thu) 06:00:00,停止中,06:00:00", "26/12/03(Thu) 12:00:00,,")
+        Dim parts() As String = SplitDay()
         Dim wrong As String = WriteCsv("LINE-C", "26/12/03(Thu) 13:00:00,稼働中,10:59:59", "26/12/03(Thu) 23:59:59,,")
-        Dim second As String = WriteCsv("LINE-C", "26/12/03(Thu) 12:00:00,段取り中,02:00:00", "26/12/03(Thu) 14:00:00,稼働中,09:59:59", "26/12/03(Thu) 23:59:59,,")
 
-        Dim shown = Answering(Sub() main.分割されたcsvファイルの読み込みToolStripMenuItem.PerformClick(), first, wrong, second)
+        Dim shown = Answering(Sub() main.分割されたcsvファイルの読み込みToolStripMenuItem.PerformClick(), parts(0), wrong, parts(1))
 
         Dim nextPart As String = "2026/12/03 12:00:00から始まるデータを読み込んでください"
         Assert.Equal({"0:00:00から始まるデータを読み込んでください", "OK", nextPart, "error", nextPart, "OK"}, shown)

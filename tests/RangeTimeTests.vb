@@ -52,9 +52,7 @@ Public Class RangeTimeTests
     <Fact>
     Public Sub ASplitDayIsMeasuredAcrossTheTimeItsFilesMeet()
         Dim main As Form1 = OpenMainWindow()
-        Dim first As String = WriteCsv("LINE-C", "26/12/03(Thu) 00:00:00,稼働中,06:00:00", "26/12/03(Thu) 06:00:00,停止中,06:00:00", "26/12/03(Thu) 12:00:00,,")
-        Dim second As String = WriteCsv("LINE-C", "26/12/03(Thu) 12:00:00,段取り中,02:00:00", "26/12/03(Thu) 14:00:00,稼働中,09:59:59", "26/12/03(Thu) 23:59:59,,")
-        Answering(Sub() main.分割されたcsvファイルの読み込みToolStripMenuItem.PerformClick(), first, second)
+        Answering(Sub() main.分割されたcsvファイルの読み込みToolStripMenuItem.PerformClick(), SplitDay())
         ChooseRange(main, 11, 0, 15, 0)
         ClickRow(main, 0)
 

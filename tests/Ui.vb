@@ -49,6 +49,12 @@ Friend Module Ui
             "26/12/02(Wed) 23:59:59,,")
     End Function
 
+    ''' <summary>One day of LINE-C split over two files that meet at 12:00.</summary>
+    Function SplitDay() As String()
+        Return {WriteCsv("LINE-C", "26/12/03(Thu) 00:00:00,稼働中,06:00:00", "26/12/03(Thu) 06:00:00,停止中,06:00:00", "26/12/03(Thu) 12:00:00,,"),
+                WriteCsv("LINE-C", "26/12/03(Thu) 12:00:00,段取り中,02:00:00", "26/12/03(Thu) 14:00:00,稼働中,09:59:59", "26/12/03(Thu) 23:59:59,,")}
+    End Function
+
     ''' <summary>
     ''' Runs a job while answering, in turn, each dialog it opens: a message box is noted and closed
     ''' with OK; a file dialog gets the next of files, or is cancelled where that is Nothing.
