@@ -1424,6 +1424,11 @@ Public Class Form1
             CSV_Load(filename)
             CHART_generate()
             exChartGenerate()
+            For i = 0 To MAX_CSV_DATA_SIZE
+                If dialog_flag AndAlso Not Chart1.Annotations.IsUniqueName("TA" & i) Then
+                    rangeTimeAnnotation(i).AnchorY = rangeTimeAnnotation(i).AnchorY + 1
+                End If
+            Next
         Else
             MessageBox.Show("csvファイルをドラッグ＆ドロップしてください。", "csvファイル以外が読み込まれました。")
         End If
@@ -1458,6 +1463,8 @@ Public Class Form1
                 rangeTimeAnnotation(i).AnchorY = rangeTimeAnnotation(i).AnchorY + 1
             End If
         Next
+        Chart1.ChartAreas(0).AxisY.Maximum = chartAreaMax
+        Chart1.ChartAreas(0).AxisY.Minimum = chartAreaMin
     End Sub
 
     Private Sub 選択行の削除ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 選択行の削除ToolStripMenuItem.Click

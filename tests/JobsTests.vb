@@ -54,13 +54,23 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub DroppingACsvFileLoadsIt()
+    Public Sub DroppingACsvFileLoadsItAndKeepsEachNoteBesideItsBar()
         Dim main As Form1 = OpenMainWindow()
+        LoadCsv(main, LateDay())
+        main.DataGridView2.CurrentCell = main.DataGridView2.Rows(0).Cells(0)
+        main.Button1.PerformClick()
         DropFiles(main, ExampleDay())
 
-        Assert.Equal("LINE-A", GridRow(main, 0)(1))
-        Assert.Equal({Math.Round(8 / 24, 4)}, Values(main.Chart1.Series("稼働時間")))
+        Assert.Equal("LINE-A", GridRow(main, 1)(1))
+        Assert.Equal({Math.Round(8 / 24, 4), Math.Round(3.5 / 24, 4)}, Values(main.Chart1.Series("稼働時間")))
         Assert.Equal({22.4997, 1, 0.5}, Values(main.Chart2.Series("LINE-A")))
+        ' The dropped file's bar takes position 1, so row 0's note moves up with its bar to 2.
+        Assert.Equal({2.0, 1.0}, {main.rangeTimeAnnotation(0).AnchorY, main.rangeTimeAnnotation(1).AnchorY})
+
+        Dim noHeader As String = Path.ChangeExtension(Path.GetTempFileName(), ".csv")
+        File.WriteAllText(noHeader, "機器,LINE-C")
+        Assert.Equal({"正しいフォーマットのcsvファイルを読み込んでください。"}, Answering(Sub() DropFiles(main, noHeader)))
+        Assert.Equal({2.0, 1.0}, {main.rangeTimeAnnotation(0).AnchorY, main.rangeTimeAnnotation(1).AnchorY})
     End Sub
 
     <Fact>
@@ -68,6 +78,8 @@ Public Class JobsTests
         Dim main As Form1 = OpenMainWindow()
         Dim parts() As String = SplitDay()
         Dim wrong As String = WriteCsv("LINE-C", "26/12/03(Thu) 13:00:00,稼働中,10:59:59", "26/12/03(Thu) 23:59:59,,")
+        main.chartAreaMin = 8 / 24
+        main.chartAreaMax = 17 / 24
 
         Dim shown = Answering(Sub() main.分割されたcsvファイルの読み込みToolStripMenuItem.PerformClick(), parts(0), wrong, parts(1))
 
@@ -77,6 +89,7 @@ Public Class JobsTests
         Assert.Equal({"2026年12月03日(木)", "LINE-C", "15:59:59  (2回)", "06:00:00  (1回)", "02:00:00  (1回)"}, GridRow(main, 0))
         Assert.Equal(1, main.ChartTimeTBL.Rows.Count)
         Assert.Equal(main.CH_Color, main.Chart1.Series("Time201").Points(0).Color)
+        Assert.Equal({8 / 24, 17 / 24}, {main.Chart1.ChartAreas(0).AxisY.Minimum, main.Chart1.ChartAreas(0).AxisY.Maximum})
     End Sub
 
     <Fact>
