@@ -248,8 +248,10 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         Public Sub PrintPreview()
             ' Mono's preview leaves its own controller on the document, which would keep later prints
-            ' from the printer.
+            ' from the printer; and it renders through the document's controller where a print dialog
+            ' left its status wrapper there, which would print instead of previewing, so it starts from none.
             Dim controller As PrintController = PrintDocument.PrintController
+            PrintDocument.PrintController = Nothing
             Using dialog As New PrintPreviewDialog With {.Document = PrintDocument}
                 dialog.ShowDialog()
             End Using
