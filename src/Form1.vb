@@ -1412,26 +1412,25 @@ Public Class Form1
         Dim filename As String
 
         Dim i As Integer
-        For i = 0 To filenames.Length - 1
-            filename += filenames(i)
+        ' Each dropped file is loaded in turn.
+        For Each filename In filenames
+            ' The comparison is case-sensitive, so only a lower-case .csv extension is loaded.
+            If System.IO.Path.GetExtension(filename) = ".csv" Then
+                ' CSV_Load only ever clears dialog_flag, and no dialog runs on a drop, so the flag is
+                ' reset here.
+                dialog_flag = True
+                CSV_Load(filename)
+                CHART_generate()
+                exChartGenerate()
+                For i = 0 To MAX_CSV_DATA_SIZE
+                    If dialog_flag AndAlso Not Chart1.Annotations.IsUniqueName("TA" & i) Then
+                        rangeTimeAnnotation(i).AnchorY = rangeTimeAnnotation(i).AnchorY + 1
+                    End If
+                Next
+            Else
+                MessageBox.Show("csvファイルをドラッグ＆ドロップしてください。", "csvファイル以外が読み込まれました。")
+            End If
         Next
-
-        ' The comparison is case-sensitive, so only a lower-case .csv extension is loaded.
-        If System.IO.Path.GetExtension(filename) = ".csv" Then
-            ' CSV_Load only ever clears dialog_flag, and no dialog runs on a drop, so the flag is
-            ' reset here.
-            dialog_flag = True
-            CSV_Load(filename)
-            CHART_generate()
-            exChartGenerate()
-            For i = 0 To MAX_CSV_DATA_SIZE
-                If dialog_flag AndAlso Not Chart1.Annotations.IsUniqueName("TA" & i) Then
-                    rangeTimeAnnotation(i).AnchorY = rangeTimeAnnotation(i).AnchorY + 1
-                End If
-            Next
-        Else
-            MessageBox.Show("csvファイルをドラッグ＆ドロップしてください。", "csvファイル以外が読み込まれました。")
-        End If
 
         'initialize
         Chart1.ChartAreas(0).AxisY.Maximum = chartAreaMax

@@ -71,6 +71,11 @@ Public Class JobsTests
         File.WriteAllText(noHeader, "機器,LINE-C")
         Assert.Equal({"正しいフォーマットのcsvファイルを読み込んでください。"}, Answering(Sub() DropFiles(main, noHeader)))
         Assert.Equal({2.0, 1.0}, {main.rangeTimeAnnotation(0).AnchorY, main.rangeTimeAnnotation(1).AnchorY})
+
+        ' Two files dropped at once load one after the other.
+        DropFiles(main, LateDay(), ExampleDay("LINE-C"))
+        Assert.Equal({"LINE-B", "LINE-A", "LINE-B", "LINE-C"}, main.ChartUnitList)
+        Assert.Equal({4.0, 3.0}, {main.rangeTimeAnnotation(0).AnchorY, main.rangeTimeAnnotation(1).AnchorY})
     End Sub
 
     <Fact>
