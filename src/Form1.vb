@@ -1551,7 +1551,7 @@ Public Class Form1
 
         For i As Integer = 0 To newChartNameList.Count - 1
             For j As Integer = 0 To ExChartTBL.Rows.Count - 1
-                If ExChartTBL.Rows(j)(1).contains(newChartNameList(i)) Then
+                If ExChartTBL.Rows(j)(1) = newChartNameList(i) Then
                     TotalONTimeROWS(i) = TotalONTimeROWS(i) + TimeSpan.Parse(ExChartTBL.Rows(j)(2))
                     TotalOFFTimeROWS(i) = TotalOFFTimeROWS(i) + TimeSpan.Parse(ExChartTBL.Rows(j)(3))
                     TotalCHTimeROWS(i) = TotalCHTimeROWS(i) + TimeSpan.Parse(ExChartTBL.Rows(j)(4))

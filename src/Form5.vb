@@ -20,9 +20,9 @@ Public Class Form5
 
         For i As Integer = 0 To ChartUnitList.Count - 1
             For j As Integer = 0 To Form1.ExChartTBL.Rows.Count - 1
-                ' A row matches when column 1 contains the unit name anywhere in it, so one row
-                ' can add to several units.
-                If Form1.ExChartTBL.Rows(j)(1).contains(ChartUnitList(i)) Then
+                ' A row matches when column 1 is the unit name itself, so each row adds to one
+                ' unit only.
+                If Form1.ExChartTBL.Rows(j)(1) = ChartUnitList(i) Then
                     ' Columns 2 to 4 hold TimeSpan text, and a value that does not parse throws
                     ' before the chart is built.
                     operationTime(i) += TimeSpan.Parse(Form1.ExChartTBL.Rows(j)(2))

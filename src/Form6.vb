@@ -24,7 +24,7 @@ Public Class Form6
         For i = 0 To ChartUnitList.Count - 1
             For j = 0 To Form1.ExChartTBL.Rows.Count - 1
 
-                If Form1.ExChartTBL.Rows(j).Item(1).contains(ChartUnitList(i)) Then
+                If Form1.ExChartTBL.Rows(j).Item(1) = ChartUnitList(i) Then
                     ' TimeSpan.Parse throws on a cell that is not a time span, which aborts the
                     ' load.
                     operating_Time(i) = operating_Time(i) + TimeSpan.Parse(Form1.ExChartTBL.Rows(j).Item(2))

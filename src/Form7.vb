@@ -26,7 +26,7 @@ Public Class Form7
             ''日付数を回す
             For Num_Date As Integer = 0 To Form1.ExChartTBL.Rows.Count - 1
                 ''もし一致の名前が見つかり加算されたら
-                If Form1.ExChartTBL.Rows(Num_Date).Item(1).contains(UnitList(Num_Unit)) Then
+                If Form1.ExChartTBL.Rows(Num_Date).Item(1) = UnitList(Num_Unit) Then
                     ' If a cell in columns 2 to 4 cannot be parsed by TimeSpan.Parse, the whole
                     ' load stops with an exception.
                     TotalTime_December(Num_Unit) += TimeSpan.Parse(Form1.ExChartTBL.Rows(Num_Date).Item(2))

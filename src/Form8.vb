@@ -22,7 +22,7 @@ Public Class Form8
         Dim ChartHCT(ChartUnitName.Count - 1) As TimeSpan
         For j As Integer = 0 To ChartUnitName.Count - 1
             For m As Integer = 0 To Form1.ExChartTBL.Rows.Count - 1
-                If (Form1.ExChartTBL.Rows(m).Item(1).contains(ChartUnitName(j))) Then
+                If (Form1.ExChartTBL.Rows(m).Item(1) = ChartUnitName(j)) Then
                     ChartHOPT(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(2))
                     ChartHNOPT(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(3))
                     ChartHCT(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(4))

@@ -98,6 +98,21 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub AUnitWhoseNameHoldsAnothersAddsNothingToItsTotals()
+        Dim main As Form1 = OpenMainWindow()
+        LoadCsv(main, ExampleDay(), ExampleDay("LINE-A2"))
+
+        Assert.Equal({22.4997, 1, 0.5}, Values(main.Chart2.Series("LINE-A")))
+        Assert.Equal({22.4997, 22.4997}, Values(main.Chart3.Series("稼働時間")))
+        Using totals As New Form5, shares As New Form6
+            totals.Show()
+            shares.Show()
+            Assert.Equal({22.4997, 1, 0.5}, Values(totals.Chart1.Series("LINE-A")))
+            Assert.Equal({22.4997, 22.4997}, Values(shares.Chart1.Series("稼働時間")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TableClearEmptiesEverythingAndTheNextLoadStartsAfresh()
         Dim main As Form1 = OpenMainWindow()
         LoadCsv(main, ExampleDay())
