@@ -1182,7 +1182,7 @@ Public Class Form1
         'ダイアログを表示する
         If sfd.ShowDialog() = DialogResult.OK Then
 
-            Chart1.SaveImage(sfd.InitialDirectory + sfd.FileName, ChartImageFormat.Png)
+            Chart1.SaveImage(sfd.InitialDirectory + sfd.FileName, If(sfd.FilterIndex = 2, ChartImageFormat.Png, ChartImageFormat.Jpeg))
 
         End If
     End Sub

@@ -72,7 +72,7 @@ Public Class Form5
 
         If graphSaver.ShowDialog() = _
             DialogResult.OK Then
-            Chart1.SaveImage(graphSaver.InitialDirectory & graphSaver.FileName, DataVisualization.Charting.ChartImageFormat.Png)
+            Chart1.SaveImage(graphSaver.InitialDirectory & graphSaver.FileName, If(graphSaver.FilterIndex = 2, DataVisualization.Charting.ChartImageFormat.Png, DataVisualization.Charting.ChartImageFormat.Jpeg))
         End If
     End Sub
 

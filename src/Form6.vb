@@ -90,7 +90,7 @@ Public Class Form6
         sfd.CheckPathExists = True
 
         If sfd.ShowDialog() = DialogResult.OK Then
-            Me.Chart1.SaveImage(sfd.InitialDirectory & sfd.FileName, DataVisualization.Charting.ChartImageFormat.Png)
+            Me.Chart1.SaveImage(sfd.InitialDirectory & sfd.FileName, If(sfd.FilterIndex = 2, DataVisualization.Charting.ChartImageFormat.Png, DataVisualization.Charting.ChartImageFormat.Jpeg))
 
 
         End If

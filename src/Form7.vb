@@ -85,7 +85,7 @@ Public Class Form7
         sfd.OverwritePrompt = True
         sfd.CheckPathExists = True
         If sfd.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            Me.Chart1.SaveImage(sfd.InitialDirectory() & sfd.FileName, System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png)
+            Me.Chart1.SaveImage(sfd.InitialDirectory() & sfd.FileName, If(sfd.FilterIndex = 2, System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png, System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Jpeg))
         End If
     End Sub
     ''印刷するためにページ設定を行う

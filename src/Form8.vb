@@ -90,7 +90,7 @@ Public Class Form8
 
         'ファイルの保存ダイアログを表示
         If sFD.ShowDialog() = DialogResult.OK Then
-            Chart1.SaveImage(sFD.InitialDirectory & sFD.FileName, DataVisualization.Charting.ChartImageFormat.Png)
+            Chart1.SaveImage(sFD.InitialDirectory & sFD.FileName, If(sFD.FilterIndex = 2, DataVisualization.Charting.ChartImageFormat.Png, DataVisualization.Charting.ChartImageFormat.Jpeg))
         End If
 
     End Sub

@@ -52,7 +52,7 @@ Public Class Form9
         sFD.CheckPathExists = True
 
         If sFD.ShowDialog() = DialogResult.OK Then
-            Chart1.SaveImage(sFD.InitialDirectory & sFD.FileName, DataVisualization.Charting.ChartImageFormat.Png)
+            Chart1.SaveImage(sFD.InitialDirectory & sFD.FileName, If(sFD.FilterIndex = 2, DataVisualization.Charting.ChartImageFormat.Png, DataVisualization.Charting.ChartImageFormat.Jpeg))
         End If
     End Sub
 

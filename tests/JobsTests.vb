@@ -171,12 +171,14 @@ Public Class JobsTests
         Dim main As Form1 = OpenMainWindow()
         LoadCsv(main, ExampleDay())
 
-        Using trend As New Form2, totals As New Form5, shares As New Form6, running As New Form7, stopped As New Form8
-            For Each window As Form In {trend, totals, shares, running, stopped}
+        Using trend As New Form2, totals As New Form5, shares As New Form6, running As New Form7, stopped As New Form8, setup As New Form9
+            For Each window As Form In {trend, totals, shares, running, stopped, setup}
                 window.Show()
                 Dim saved As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jpeg")
                 Answering(Sub() window.Controls.OfType(Of MenuStrip).First().Items.OfType(Of ToolStripMenuItem).First().DropDownItems(0).PerformClick(), saved)
                 Using image As New Bitmap(saved)
+                    ' The default name and filter are jpeg, so the file holds JPEG data.
+                    Assert.Equal(Imaging.ImageFormat.Jpeg, image.RawFormat)
                     Assert.Equal(window.Controls.OfType(Of DataVisualization.Charting.Chart).First().Size, image.Size)
                     ' Titles, axes and background are black, grey and white: a coloured pixel is drawn data.
                     Assert.Contains(Enumerable.Range(0, image.Width * image.Height).Select(Function(i) image.GetPixel(i Mod image.Width, i \ image.Width)),
