@@ -1483,11 +1483,12 @@ Public Class Form1
         Next
         Chart1.Annotations.Remove(rangeTimeAnnotation(DataGridView2.Rows.Count - 1)) 'グラフの範囲指定の消去
         DisplayTBL.Rows.RemoveAt(row_num)
-        ' DisplayTBL lists files oldest first, but ChartTimeTBL and ChartStateTBL hold them newest
-        ' first. Grid row r is therefore chart row Count - r - 1. With 3 rows, grid row 0 is chart
-        ' row 2.
+        ' DisplayTBL lists files oldest first, but ChartTimeTBL, ChartStateTBL and ChartDataTBL
+        ' hold them newest first. Grid row r is therefore chart row Count - r - 1. With 3 rows,
+        ' grid row 0 is chart row 2.
         ChartTimeTBL.Rows.RemoveAt(ChartTimeTBL.Rows.Count - row_num - 1)
         ChartStateTBL.Rows.RemoveAt(ChartStateTBL.Rows.Count - row_num - 1)
+        ChartDataTBL.Rows.RemoveAt(ChartDataTBL.Rows.Count - row_num - 1)
         ' ExChartTBL and ChartUnitList grow only by appending, so they share the grid's order and
         ' take row_num directly.
         ExChartTBL.Rows.RemoveAt(row_num)
@@ -1506,11 +1507,11 @@ Public Class Form1
         'csvdata_container.csvdata(i).timeがDateTime型の配列であるためNullは入らない（下のように初期化する場合DataGridView2のsizeとインデックスを直すため色々とややこしいコードが必要）
         csvdata_container.csvdata(row_num) = New CSV_Data(MAX_DATA_SIZE)
         '消されたセルより上の順にcsvdata_containerの値を1は大きくする
-        For i As Integer = 0 To csvdata_container.size - 1
+        For i As Integer = 0 To csvdata_container.size - row_num - 2
             csvdata_container.csvdata(row_num + i) = csvdata_container.csvdata(row_num + i + 1)
         Next
 
-        csvdata_container.csvdata(csvdata_container.size) = New CSV_Data(MAX_DATA_SIZE)
+        csvdata_container.csvdata(csvdata_container.size - 1) = New CSV_Data(MAX_DATA_SIZE)
         '１つcsvdata_containerのデータが消えるため減らしてあげる
         csvdata_container.size = csvdata_container.size - 1
 

@@ -143,6 +143,7 @@ Public Class JobsTests
         Assert.Equal({Math.Round(3.5 / 24, 4)}, Values(main.Chart1.Series("稼働時間")))
         Assert.Equal({"LINE-B"}, main.Chart2.Series.Select(Function(s) s.Name))
         Assert.Equal({"LINE-B停止時間"}, main.Chart5.Series.Select(Function(s) s.Name))
+        Assert.Equal({"LINE-B" & vbCrLf & "2026年12月02日(水)"}, CType(main.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(0)))
 
         ClickRow(main, 0)
         Assert.Equal("　稼働時間03:30:00" & vbCrLf & "　停止時間10:59:00" & vbCrLf & "段取り時間01:00:00", main.Label7.Text)
