@@ -281,29 +281,29 @@ Public Class Form1
 
             Dim arrCsvData As New ArrayList()
 
-            Dim r As New FileIO.TextFieldParser(FileName, System.Text.Encoding.GetEncoding(932))
-            Dim currentRow As String()
+            Using r As New FileIO.TextFieldParser(FileName, System.Text.Encoding.GetEncoding(932))
+                Dim currentRow As String()
 
-            '区切り文字はコンマ
-            r.TextFieldType = FileIO.FieldType.Delimited
-            r.Delimiters = New String() {","}
+                '区切り文字はコンマ
+                r.TextFieldType = FileIO.FieldType.Delimited
+                r.Delimiters = New String() {","}
 
 
-            '各フィールドが"で囲まれているか
-            r.HasFieldsEnclosedInQuotes = True
-            '各フィールドの前後からスペースを削除するか
-            r.TrimWhiteSpace = True
+                '各フィールドが"で囲まれているか
+                r.HasFieldsEnclosedInQuotes = True
+                '各フィールドの前後からスペースを削除するか
+                r.TrimWhiteSpace = True
 
-            While Not r.EndOfData
+                While Not r.EndOfData
 
-                '1行読み込み
-                currentRow = r.ReadFields
+                    '1行読み込み
+                    currentRow = r.ReadFields
 
-                '読み込んだ値をコレクションに追加
-                arrCsvData.Add(currentRow)
+                    '読み込んだ値をコレクションに追加
+                    arrCsvData.Add(currentRow)
 
-            End While
-            r.Close()
+                End While
+            End Using
 
             Dim startRowcount As Integer = 0
             '全列「時刻」が見つからない時
@@ -651,23 +651,23 @@ Public Class Form1
 
         Dim arrCsvData As New ArrayList()
         ' Code page 932 is Shift_JIS, which the Japanese headers and state names are read with.
-        Dim r As New FileIO.TextFieldParser(csvFileName, System.Text.Encoding.GetEncoding(932))
-        Dim currentRow As String()
+        Using r As New FileIO.TextFieldParser(csvFileName, System.Text.Encoding.GetEncoding(932))
+            Dim currentRow As String()
 
-        '区切り文字はコンマ
-        r.TextFieldType = FileIO.FieldType.Delimited
-        r.Delimiters = New String() {","}
-        '被修飾子あり
-        r.HasFieldsEnclosedInQuotes = True
-        '各フィールドの前後からスペースを削除するか
-        r.TrimWhiteSpace = True
+            '区切り文字はコンマ
+            r.TextFieldType = FileIO.FieldType.Delimited
+            r.Delimiters = New String() {","}
+            '被修飾子あり
+            r.HasFieldsEnclosedInQuotes = True
+            '各フィールドの前後からスペースを削除するか
+            r.TrimWhiteSpace = True
 
-        While Not r.EndOfData
-            currentRow = r.ReadFields
-            '読み込んだ値をコレクションに追加
-            arrCsvData.Add(currentRow)
-        End While
-        r.Close()
+            While Not r.EndOfData
+                currentRow = r.ReadFields
+                '読み込んだ値をコレクションに追加
+                arrCsvData.Add(currentRow)
+            End While
+        End Using
 
         Dim startRowcount As Integer = 0
         '全列「時刻」が見つからない時
