@@ -215,7 +215,8 @@ Public Class Form1
     ''' Loads one day split over consecutive files, placed in four segments of CSV_DATA_SIZE slots.
     ''' The first file must start at 0:00:00, and each later file at the last timestamp of the one
     ''' before. Segment k starts at slot k × 200, so a file with more than 200 data rows runs into
-    ''' the next segment. Loading stops when a segment ends at 23:59:59 or the dialog is cancelled.
+    ''' the next segment. Loading stops when a segment ends at 23:59:59, after the fourth segment,
+    ''' or when the dialog is cancelled.
     ''' </summary>
     Private Sub Multi_CSV_Load()
         Dim change_day1 As DateTime
@@ -502,6 +503,8 @@ Public Class Form1
                     sampleArrayList2.Rows(0)(600 + i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
+                ' The fourth segment is the last, so it completes the day.
+                Exit Do
             End If
             ' Any segment ending at 23:59:59 completes the day. The time text depends on the
             ' culture, as with the "0:00:00" check.

@@ -98,6 +98,22 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub ADaySplitOverFourFilesLoadsAfterItsFourthFile()
+        Dim main As Form1 = OpenMainWindow()
+        Dim day As String = "26/12/04(Fri) "
+        Dim parts() As String = {WriteCsv("LINE-D", day & "00:00:00,稼働中,06:00:00", day & "06:00:00,,"),
+                                 WriteCsv("LINE-D", day & "06:00:00,停止中,06:00:00", day & "12:00:00,,"),
+                                 WriteCsv("LINE-D", day & "12:00:00,段取り中,06:00:00", day & "18:00:00,,"),
+                                 WriteCsv("LINE-D", day & "18:00:00,稼働中,05:59:59", day & "23:59:59,,"),
+                                 Nothing}
+
+        ' Nothing cancels a fifth open dialog, which would drop the whole day.
+        Answering(Sub() main.分割されたcsvファイルの読み込みToolStripMenuItem.PerformClick(), parts)
+
+        Assert.Equal({"2026年12月04日(金)", "LINE-D", "11:59:59  (2回)", "06:00:00  (1回)", "06:00:00  (1回)"}, GridRow(main, 0))
+    End Sub
+
+    <Fact>
     Public Sub AUnitWhoseNameHoldsAnothersAddsNothingToItsTotals()
         Dim main As Form1 = OpenMainWindow()
         LoadCsv(main, ExampleDay(), ExampleDay("LINE-A2"))
