@@ -233,17 +233,17 @@ Public Class Form1
         Dim totalrowcount As Integer = 0
 
         '読み込んだ全ファイル分の時刻記録用と状態記録用のデータテーブル
-        Dim sampleArrayList As New DataTable
-        Dim sampleArrayList2 As New DataTable
-        sampleArrayList.Columns.Add(New DataColumn("日付"))
-        sampleArrayList.Columns.Add(New DataColumn("NoData"))
-        sampleArrayList2.Columns.Add(New DataColumn("NoData"))
+        Dim time_Tbl As New DataTable
+        Dim state_Tbl As New DataTable
+        time_Tbl.Columns.Add(New DataColumn("日付"))
+        time_Tbl.Columns.Add(New DataColumn("NoData"))
+        state_Tbl.Columns.Add(New DataColumn("NoData"))
         For i As Integer = 1 To MAX_DATA_SIZE
-            sampleArrayList.Columns.Add(New DataColumn("Time" & i))
-            sampleArrayList2.Columns.Add(New DataColumn("State" & i))
+            time_Tbl.Columns.Add(New DataColumn("Time" & i))
+            state_Tbl.Columns.Add(New DataColumn("State" & i))
         Next
-        sampleArrayList.Rows.Add()
-        sampleArrayList2.Rows.Add()
+        time_Tbl.Rows.Add()
+        state_Tbl.Rows.Add()
 
         Do
 
@@ -435,10 +435,10 @@ Public Class Form1
                     stateTimeList(i) = stateList(i)
                 Next
 
-                sampleArrayList.Rows(0)(0) = Unit_Name & ControlChars.CrLf & dTime(0).ToString("yyyy年MM月dd日(ddd)")
+                time_Tbl.Rows(0)(0) = Unit_Name & ControlChars.CrLf & dTime(0).ToString("yyyy年MM月dd日(ddd)")
                 For i = 0 To dataCount - 1
-                    sampleArrayList.Rows(0)(i + 2) = operatingTimeList(i).TotalDays
-                    sampleArrayList2.Rows(0)(i + 1) = stateList(i)
+                    time_Tbl.Rows(0)(i + 2) = operatingTimeList(i).TotalDays
+                    state_Tbl.Rows(0)(i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
                 ' dataCount now counts every data row, so this is the timestamp of the file's last
@@ -459,8 +459,8 @@ Public Class Form1
                 Next
 
                 For i = 0 To dataCount - 1
-                    sampleArrayList.Rows(0)(CSV_DATA_SIZE + i + 2) = operatingTimeList(i).TotalDays
-                    sampleArrayList2.Rows(0)(CSV_DATA_SIZE + i + 1) = stateList(i)
+                    time_Tbl.Rows(0)(CSV_DATA_SIZE + i + 2) = operatingTimeList(i).TotalDays
+                    state_Tbl.Rows(0)(CSV_DATA_SIZE + i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
                 change_day2 = dTime(dataCount - 1)
@@ -479,8 +479,8 @@ Public Class Form1
                 Next
 
                 For i = 0 To dataCount - 1
-                    sampleArrayList.Rows(0)(400 + i + 2) = operatingTimeList(i).TotalDays
-                    sampleArrayList2.Rows(0)(400 + i + 1) = stateList(i)
+                    time_Tbl.Rows(0)(400 + i + 2) = operatingTimeList(i).TotalDays
+                    state_Tbl.Rows(0)(400 + i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
                 change_day3 = dTime(dataCount - 1)
@@ -499,8 +499,8 @@ Public Class Form1
                 Next
 
                 For i = 0 To dataCount - 1
-                    sampleArrayList.Rows(0)(600 + i + 2) = operatingTimeList(i).TotalDays
-                    sampleArrayList2.Rows(0)(600 + i + 1) = stateList(i)
+                    time_Tbl.Rows(0)(600 + i + 2) = operatingTimeList(i).TotalDays
+                    state_Tbl.Rows(0)(600 + i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
                 ' The fourth segment is the last, so it completes the day.
@@ -533,11 +533,11 @@ Public Class Form1
         ' Counts state entries, not time, for the "(n回)" figures. Columns 0 to 800 cover NoData
         ' and State1 to State800.
         For i = 0 To MAX_DATA_SIZE
-            If sampleArrayList2.Rows(0)(i).ToString = "稼働中" Then
+            If state_Tbl.Rows(0)(i).ToString = "稼働中" Then
                 onCount = onCount + 1
-            ElseIf sampleArrayList2.Rows(0)(i).ToString = "停止中" Then
+            ElseIf state_Tbl.Rows(0)(i).ToString = "停止中" Then
                 offCount = offCount + 1
-            ElseIf sampleArrayList2.Rows(0)(i).ToString = "段取り中" Then
+            ElseIf state_Tbl.Rows(0)(i).ToString = "段取り中" Then
                 chCount = chCount + 1
             End If
         Next
@@ -570,21 +570,21 @@ Public Class Form1
 
         ExChartTBL.Merge(ExportDataTable)
 
-        Dim onTimeTable As New DataTable
-        onTimeTable.Columns.Add(New DataColumn("日付"))
-        onTimeTable.Columns.Add(New DataColumn("ユニット名"))
-        onTimeTable.Columns.Add(New DataColumn("総稼働時間"))
-        onTimeTable.Columns.Add(New DataColumn("総停止時間"))
-        onTimeTable.Columns.Add(New DataColumn("総段取り時間"))
+        Dim DisplayTable As New DataTable
+        DisplayTable.Columns.Add(New DataColumn("日付"))
+        DisplayTable.Columns.Add(New DataColumn("ユニット名"))
+        DisplayTable.Columns.Add(New DataColumn("総稼働時間"))
+        DisplayTable.Columns.Add(New DataColumn("総停止時間"))
+        DisplayTable.Columns.Add(New DataColumn("総段取り時間"))
 
-        onTimeTable.Rows.Add()
-        onTimeTable.Rows(0)(0) = change_day1.ToString("yyyy年MM月dd日(ddd)")
-        onTimeTable.Rows(0)(1) = Unit_Name
-        onTimeTable.Rows(0)(2) = sigma_onTime.ToString & "  (" & onCount & "回)"
-        onTimeTable.Rows(0)(3) = sigma_offTime.ToString & "  (" & offCount & "回)"
-        onTimeTable.Rows(0)(4) = sigma_changeTime.ToString & "  (" & chCount & "回)"
+        DisplayTable.Rows.Add()
+        DisplayTable.Rows(0)(0) = change_day1.ToString("yyyy年MM月dd日(ddd)")
+        DisplayTable.Rows(0)(1) = Unit_Name
+        DisplayTable.Rows(0)(2) = sigma_onTime.ToString & "  (" & onCount & "回)"
+        DisplayTable.Rows(0)(3) = sigma_offTime.ToString & "  (" & offCount & "回)"
+        DisplayTable.Rows(0)(4) = sigma_changeTime.ToString & "  (" & chCount & "回)"
 
-        DisplayTBL.Merge(onTimeTable)
+        DisplayTBL.Merge(DisplayTable)
 
         DataGridView2.DataSource = DisplayTBL
 
@@ -592,37 +592,37 @@ Public Class Form1
         For Each column As DataGridViewColumn In DataGridView2.Columns
             column.SortMode = DataGridViewColumnSortMode.NotSortable
         Next
-        Dim dClm As New DataTable
-        dClm.Columns.Add(New DataColumn("日付"))
-        dClm.Columns.Add(New DataColumn("NoData"))
+        Dim table As New DataTable
+        table.Columns.Add(New DataColumn("日付"))
+        table.Columns.Add(New DataColumn("NoData"))
         '時刻の書かれたカラム部分を作成
         For i = 1 To MAX_DATA_SIZE
-            dClm.Columns.Add(New DataColumn("稼働時間" & i))
-            dClm.Columns.Add(New DataColumn("停止時間" & i))
-            dClm.Columns.Add(New DataColumn("段取り時間" & i))
+            table.Columns.Add(New DataColumn("稼働時間" & i))
+            table.Columns.Add(New DataColumn("停止時間" & i))
+            table.Columns.Add(New DataColumn("段取り時間" & i))
         Next
-        dClm.Rows.Add()
-        dClm.Rows(0)(0) = Unit_Name & change_day1.ToString(ControlChars.CrLf & "yyyy年M月dd日(ddd)")
+        table.Rows.Add()
+        table.Rows(0)(0) = Unit_Name & change_day1.ToString(ControlChars.CrLf & "yyyy年M月dd日(ddd)")
 
         For i = 0 To 799
             ' Record 0 lands in 稼働時間1, 停止時間1 and 段取り時間1 (columns 2, 3 and 4). Only the column for
             ' the record's own state is set; the other two stay TimeSpan.Zero.
-            dClm.Rows(0)(3 * i + 2) = onTimeList(i)
-            dClm.Rows(0)(3 * i + 3) = offTimeList(i)
-            dClm.Rows(0)(3 * i + 4) = changeTimeList(i)
+            table.Rows(0)(3 * i + 2) = onTimeList(i)
+            table.Rows(0)(3 * i + 3) = offTimeList(i)
+            table.Rows(0)(3 * i + 4) = changeTimeList(i)
         Next
 
-        sampleArrayList.Merge(ChartTimeTBL)
+        time_Tbl.Merge(ChartTimeTBL)
         ChartTimeTBL.Clear()
-        ChartTimeTBL.Merge(sampleArrayList)
+        ChartTimeTBL.Merge(time_Tbl)
 
-        sampleArrayList2.Merge(ChartStateTBL)
+        state_Tbl.Merge(ChartStateTBL)
         ChartStateTBL.Clear()
-        ChartStateTBL.Merge(sampleArrayList2)
+        ChartStateTBL.Merge(state_Tbl)
 
-        dClm.Merge(ChartDataTBL)
+        table.Merge(ChartDataTBL)
         ChartDataTBL.Clear()
-        ChartDataTBL.Merge(dClm)
+        ChartDataTBL.Merge(table)
 
         Label8.Visible = False
 
@@ -692,7 +692,7 @@ Public Class Form1
         'csvDataをList<TimeSpan>に変換
         Dim operatingTimeList As TimeSpan() = New TimeSpan(arrCsvData.Count - startRowcount - 1) {}
         Dim stateList As String() = New String(arrCsvData.Count - startRowcount - 1) {}
-        Dim loadTimeList As String() = New String(arrCsvData.Count - startRowcount - 1) {}
+        Dim itemList As String() = New String(arrCsvData.Count - startRowcount - 1) {}
 
         dataCount = 0
         loadedrowcount = 0
@@ -736,13 +736,13 @@ Public Class Form1
             If loadedrowcount >= startRowcount And dataCount < arrCsvData.Count - startRowcount Then
                 'カラム名「日付」のフィールドの値のみをList<DateTime>に入れる
                 dTime(dataCount) = DateTime.ParseExact(column(0), dateFmt, culture)
-                loadTimeList(dataCount) = column(1)
+                itemList(dataCount) = column(1)
                 dataCount = dataCount + 1
             End If
             loadedrowcount = loadedrowcount + 1
         Next column
 
-        Dim moveTimeList As TimeSpan() = New TimeSpan(800) {}
+        Dim onTimeList As TimeSpan() = New TimeSpan(800) {}
         Dim offTimeList As TimeSpan() = New TimeSpan(800) {}
         Dim changeTimeList As TimeSpan() = New TimeSpan(800) {}
         ' Count() is the length but is used here as the upper bound, so each array gets one extra
@@ -760,7 +760,7 @@ Public Class Form1
 
                 'インデックス番号は0から
                 If stateList(loopcount) = "稼働中" Then
-                    moveTimeList(loopcount) = operatingTimeList(loopcount)
+                    onTimeList(loopcount) = operatingTimeList(loopcount)
                 ElseIf stateList(loopcount) = "停止中" Then
                     offTimeList(loopcount) = operatingTimeList(loopcount)
                 ElseIf stateList(loopcount) = "段取り中" Then
@@ -800,7 +800,7 @@ Public Class Form1
                 For loopcount As Integer = 0 To changeloadlList.Count - 1
 
                     If addstateList(loopcount) = "稼働中" Then
-                        moveTimeList(loopcount) = changeloadlList(loopcount)
+                        onTimeList(loopcount) = changeloadlList(loopcount)
                     ElseIf addstateList(loopcount) = "停止中" Then
                         offTimeList(loopcount) = changeloadlList(loopcount)
                     ElseIf addstateList(loopcount) = "段取り中" Then
@@ -856,7 +856,7 @@ Public Class Form1
         ChartStateTBL.Clear()
         ChartStateTBL.Merge(state_Tbl)
 
-        Dim sigma_moveTime As TimeSpan
+        Dim sigma_onTime As TimeSpan
         Dim sigma_offTime As TimeSpan
         Dim sigma_changeTime As TimeSpan
         Dim onCount As Integer = 0
@@ -874,7 +874,7 @@ Public Class Form1
         Next
 
         For loopcount As Integer = 0 To 799
-            sigma_moveTime = sigma_moveTime + moveTimeList(loopcount)
+            sigma_onTime = sigma_onTime + onTimeList(loopcount)
             sigma_offTime = sigma_offTime + offTimeList(loopcount)
             sigma_changeTime = sigma_changeTime + changeTimeList(loopcount)
         Next
@@ -889,7 +889,7 @@ Public Class Form1
         DisplayTable.Rows.Add()
         DisplayTable.Rows(0)(0) = dTime(0).ToString("yyyy年MM月dd日(ddd)")
         DisplayTable.Rows(0)(1) = Unit_Name
-        DisplayTable.Rows(0)(2) = sigma_moveTime.ToString & "  (" & onCount & "回)"
+        DisplayTable.Rows(0)(2) = sigma_onTime.ToString & "  (" & onCount & "回)"
         DisplayTable.Rows(0)(3) = sigma_offTime.ToString & "  (" & offCount & "回)"
         DisplayTable.Rows(0)(4) = sigma_changeTime.ToString & "  (" & chCount & "回)"
 
@@ -914,7 +914,7 @@ Public Class Form1
         ExportDataTable.Rows.Add()
         ExportDataTable.Rows(0)(0) = dTime(0).ToString("D")
         ExportDataTable.Rows(0)(1) = Unit_Name
-        ExportDataTable.Rows(0)(2) = sigma_moveTime
+        ExportDataTable.Rows(0)(2) = sigma_onTime
         ExportDataTable.Rows(0)(3) = sigma_offTime
         ExportDataTable.Rows(0)(4) = sigma_changeTime
 
@@ -939,7 +939,7 @@ Public Class Form1
         End If
 
         For i = 0 To 799
-            table.Rows(0)(3 * i + 2) = moveTimeList(i)
+            table.Rows(0)(3 * i + 2) = onTimeList(i)
             table.Rows(0)(3 * i + 3) = offTimeList(i)
             table.Rows(0)(3 * i + 4) = changeTimeList(i)
         Next
