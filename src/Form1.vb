@@ -328,7 +328,7 @@ Public Class Form1
             Dim culture As CultureInfo = System.Globalization.CultureInfo.InvariantCulture
 
             'arrCsvDataをList<TimeSpan>に変換
-            Dim operatingTimeList As TimeSpan() = New TimeSpan(arrCsvData.Count - startRowcount - 1) {}
+            Dim durationList As TimeSpan() = New TimeSpan(arrCsvData.Count - startRowcount - 1) {}
 
             Dim stateList As String() = New String(arrCsvData.Count - startRowcount - 1) {}
 
@@ -342,7 +342,7 @@ Public Class Form1
                 If loadedrowcount >= startRowcount And dataCount < arrCsvData.Count - startRowcount - 1 Then
                     ' Column 4 holds the duration of each state record and must parse as a
                     ' TimeSpan. A bad value throws, and the exception is not caught.
-                    operatingTimeList(dataCount) = TimeSpan.Parse(column(4))
+                    durationList(dataCount) = TimeSpan.Parse(column(4))
                     dataCount = dataCount + 1
                 End If
                 loadedrowcount = loadedrowcount + 1
@@ -425,11 +425,11 @@ Public Class Form1
             If dTime(0).ToString("T") = "0:00:00" Then
                 For i As Integer = 0 To dataCount - 1
                     If stateList(i) = "稼働中" Then
-                        onTimeList(i) = operatingTimeList(i)
+                        onTimeList(i) = durationList(i)
                     ElseIf stateList(i) = "停止中" Then
-                        offTimeList(i) = operatingTimeList(i)
+                        offTimeList(i) = durationList(i)
                     ElseIf stateList(i) = "段取り中" Then
-                        changeTimeList(i) = operatingTimeList(i)
+                        changeTimeList(i) = durationList(i)
                     End If
                     dTimeList(i) = dTime(i)
                     stateTimeList(i) = stateList(i)
@@ -437,7 +437,7 @@ Public Class Form1
 
                 time_Tbl.Rows(0)(0) = Unit_Name & ControlChars.CrLf & dTime(0).ToString("yyyy年MM月dd日(ddd)")
                 For i = 0 To dataCount - 1
-                    time_Tbl.Rows(0)(i + 2) = operatingTimeList(i).TotalDays
+                    time_Tbl.Rows(0)(i + 2) = durationList(i).TotalDays
                     state_Tbl.Rows(0)(i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
@@ -448,18 +448,18 @@ Public Class Form1
             ElseIf dTime(0) = change_day1 Then
                 For i = 0 To dataCount - 1
                     If stateList(i) = "稼働中" Then
-                        onTimeList(CSV_DATA_SIZE + i) = operatingTimeList(i)
+                        onTimeList(CSV_DATA_SIZE + i) = durationList(i)
                     ElseIf stateList(i) = "停止中" Then
-                        offTimeList(CSV_DATA_SIZE + i) = operatingTimeList(i)
+                        offTimeList(CSV_DATA_SIZE + i) = durationList(i)
                     ElseIf stateList(i) = "段取り中" Then
-                        changeTimeList(CSV_DATA_SIZE + i) = operatingTimeList(i)
+                        changeTimeList(CSV_DATA_SIZE + i) = durationList(i)
                     End If
                     dTimeList(CSV_DATA_SIZE + i) = dTime(i)
                     stateTimeList(CSV_DATA_SIZE + i) = stateList(i)
                 Next
 
                 For i = 0 To dataCount - 1
-                    time_Tbl.Rows(0)(CSV_DATA_SIZE + i + 2) = operatingTimeList(i).TotalDays
+                    time_Tbl.Rows(0)(CSV_DATA_SIZE + i + 2) = durationList(i).TotalDays
                     state_Tbl.Rows(0)(CSV_DATA_SIZE + i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
@@ -468,18 +468,18 @@ Public Class Form1
             ElseIf dTime(0) = change_day2 Then
                 For i = 0 To dataCount - 1
                     If stateList(i) = "稼働中" Then
-                        onTimeList(400 + i) = operatingTimeList(i)
+                        onTimeList(400 + i) = durationList(i)
                     ElseIf stateList(i) = "停止中" Then
-                        offTimeList(400 + i) = operatingTimeList(i)
+                        offTimeList(400 + i) = durationList(i)
                     ElseIf stateList(i) = "段取り中" Then
-                        changeTimeList(400 + i) = operatingTimeList(i)
+                        changeTimeList(400 + i) = durationList(i)
                     End If
                     dTimeList(400 + i) = dTime(i)
                     stateTimeList(400 + i) = stateList(i)
                 Next
 
                 For i = 0 To dataCount - 1
-                    time_Tbl.Rows(0)(400 + i + 2) = operatingTimeList(i).TotalDays
+                    time_Tbl.Rows(0)(400 + i + 2) = durationList(i).TotalDays
                     state_Tbl.Rows(0)(400 + i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
@@ -488,18 +488,18 @@ Public Class Form1
             ElseIf dTime(0) = change_day3 Then
                 For i = 0 To dataCount - 1
                     If stateList(i) = "稼働中" Then
-                        onTimeList(600 + i) = operatingTimeList(i)
+                        onTimeList(600 + i) = durationList(i)
                     ElseIf stateList(i) = "停止中" Then
-                        offTimeList(600 + i) = operatingTimeList(i)
+                        offTimeList(600 + i) = durationList(i)
                     ElseIf stateList(i) = "段取り中" Then
-                        changeTimeList(600 + i) = operatingTimeList(i)
+                        changeTimeList(600 + i) = durationList(i)
                     End If
                     dTimeList(600 + i) = dTime(i)
                     stateTimeList(600 + i) = stateList(i)
                 Next
 
                 For i = 0 To dataCount - 1
-                    time_Tbl.Rows(0)(600 + i + 2) = operatingTimeList(i).TotalDays
+                    time_Tbl.Rows(0)(600 + i + 2) = durationList(i).TotalDays
                     state_Tbl.Rows(0)(600 + i + 1) = stateList(i)
                 Next
                 totalrowcount = totalrowcount + dataCount
@@ -690,7 +690,7 @@ Public Class Form1
 
         Dim culture As CultureInfo = System.Globalization.CultureInfo.InvariantCulture
         'csvDataをList<TimeSpan>に変換
-        Dim operatingTimeList As TimeSpan() = New TimeSpan(arrCsvData.Count - startRowcount - 1) {}
+        Dim durationList As TimeSpan() = New TimeSpan(arrCsvData.Count - startRowcount - 1) {}
         Dim stateList As String() = New String(arrCsvData.Count - startRowcount - 1) {}
         Dim itemList As String() = New String(arrCsvData.Count - startRowcount - 1) {}
 
@@ -699,7 +699,7 @@ Public Class Form1
 
         For Each column As String() In arrCsvData
             If loadedrowcount >= startRowcount And dataCount < arrCsvData.Count - startRowcount - 1 Then
-                operatingTimeList(dataCount) = TimeSpan.Parse(column(4))
+                durationList(dataCount) = TimeSpan.Parse(column(4))
                 dataCount = dataCount + 1
             End If
             loadedrowcount = loadedrowcount + 1
@@ -749,22 +749,22 @@ Public Class Form1
         ' slot for the prepended NoData entry.
         Dim addTimeList As DateTime() = New DateTime(dTime.Count()) {}
         Dim addstateList As String() = New String(stateList.Count()) {}
-        Dim changeloadlList As TimeSpan() = New TimeSpan(operatingTimeList.Count()) {}
+        Dim addDurationList As TimeSpan() = New TimeSpan(durationList.Count()) {}
 
 
         '0:00:00～23:59:59が含まれる時は以下の処理==============================================================================================
         If dTime(0).ToString("T") = "0:00:00" Then
             csvdata_container.add_csvdata(dataCount, dTime, stateList)
 
-            For loopcount As Integer = 0 To operatingTimeList.Count - 1
+            For loopcount As Integer = 0 To durationList.Count - 1
 
                 'インデックス番号は0から
                 If stateList(loopcount) = "稼働中" Then
-                    onTimeList(loopcount) = operatingTimeList(loopcount)
+                    onTimeList(loopcount) = durationList(loopcount)
                 ElseIf stateList(loopcount) = "停止中" Then
-                    offTimeList(loopcount) = operatingTimeList(loopcount)
+                    offTimeList(loopcount) = durationList(loopcount)
                 ElseIf stateList(loopcount) = "段取り中" Then
-                    changeTimeList(loopcount) = operatingTimeList(loopcount)
+                    changeTimeList(loopcount) = durationList(loopcount)
                 End If
             Next
 
@@ -779,7 +779,7 @@ Public Class Form1
                 ' of 8:30:00.
                 addTimeList(0) = dTime(0).Date
                 addstateList(0) = "NoData"
-                changeloadlList(0) = dTime(0) - addTimeList(0)
+                addDurationList(0) = dTime(0) - addTimeList(0)
 
                 For i = 1 To dTime.Count()
                     addTimeList(i) = dTime(i - 1)
@@ -790,21 +790,21 @@ Public Class Form1
                 Next
 
                 For i = 1 To dTime.Count()
-                    changeloadlList(i) = operatingTimeList(i - 1)
+                    addDurationList(i) = durationList(i - 1)
                 Next
 
                 ' This is one entry more than the data rows, because of the prepended NoData
                 ' entry.
                 csvdata_container.add_csvdata(dataCount + 1, addTimeList, addstateList)
 
-                For loopcount As Integer = 0 To changeloadlList.Count - 1
+                For loopcount As Integer = 0 To addDurationList.Count - 1
 
                     If addstateList(loopcount) = "稼働中" Then
-                        onTimeList(loopcount) = changeloadlList(loopcount)
+                        onTimeList(loopcount) = addDurationList(loopcount)
                     ElseIf addstateList(loopcount) = "停止中" Then
-                        offTimeList(loopcount) = changeloadlList(loopcount)
+                        offTimeList(loopcount) = addDurationList(loopcount)
                     ElseIf addstateList(loopcount) = "段取り中" Then
-                        changeTimeList(loopcount) = changeloadlList(loopcount)
+                        changeTimeList(loopcount) = addDurationList(loopcount)
                     End If
 
                 Next
@@ -833,14 +833,14 @@ Public Class Form1
         If addstateList(0) = "NoData" Then
             ' The gap goes into the NoData column, so the records start at Time1 and State1
             ' whether or not a gap was inserted.
-            time_Tbl.Rows(0)(1) = changeloadlList(0).TotalDays
+            time_Tbl.Rows(0)(1) = addDurationList(0).TotalDays
             state_Tbl.Rows(0)(0) = "NoData"
         End If
 
-        For loopcount As Integer = 0 To operatingTimeList.Count - 1
+        For loopcount As Integer = 0 To durationList.Count - 1
             ' Values are fractions of a day (TotalDays), matching the 0 to 1 range of the Y axis.
             ' For example, 6 hours gives 0.25.
-            time_Tbl.Rows(0)(loopcount + 2) = operatingTimeList(loopcount).TotalDays
+            time_Tbl.Rows(0)(loopcount + 2) = durationList(loopcount).TotalDays
             state_Tbl.Rows(0)(loopcount + 1) = stateList(loopcount)
         Next
 
@@ -935,7 +935,7 @@ Public Class Form1
         table.Rows(0)(0) = Unit_Name & dTime(0).ToString(ControlChars.CrLf & "yyyy年M月dd日(ddd)")
 
         If addstateList(0) = "NoData" Then
-            table.Rows(0)(1) = changeloadlList(0)
+            table.Rows(0)(1) = addDurationList(0)
         End If
 
         For i = 0 To 799
