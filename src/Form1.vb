@@ -627,22 +627,22 @@ Public Class Form1
         Label8.Visible = False
 
         ' This is the index of the row just added, since DisplayTBL appends new rows at the end.
-        Dim rowCount As Integer = DataGridView2.Rows.Count - 1
-        rangeTimeAnnotation(rowCount) = New TextAnnotation
+        Dim rowIndex As Integer = DataGridView2.Rows.Count - 1
+        rangeTimeAnnotation(rowIndex) = New TextAnnotation
 
         ' An empty annotation is created on every load so that "TA" & row exists for each grid
         ' row. The shift loops and row deletion use IsUniqueName to tell which slots hold an
         ' annotation.
-        rangeTimeAnnotation(rowCount).Name = "TA" & rowCount
-        rangeTimeAnnotation(rowCount).Text = ""
-        rangeTimeAnnotation(rowCount).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
-        rangeTimeAnnotation(rowCount).AxisY = Chart1.ChartAreas(0).AxisY
-        rangeTimeAnnotation(rowCount).AnchorAlignment = ContentAlignment.MiddleLeft
-        rangeTimeAnnotation(rowCount).Alignment = ContentAlignment.MiddleLeft
-        rangeTimeAnnotation(rowCount).AnchorY = 0
-        rangeTimeAnnotation(rowCount).X = Chart1.ChartAreas(0).AxisY.Maximum
+        rangeTimeAnnotation(rowIndex).Name = "TA" & rowIndex
+        rangeTimeAnnotation(rowIndex).Text = ""
+        rangeTimeAnnotation(rowIndex).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
+        rangeTimeAnnotation(rowIndex).AxisY = Chart1.ChartAreas(0).AxisY
+        rangeTimeAnnotation(rowIndex).AnchorAlignment = ContentAlignment.MiddleLeft
+        rangeTimeAnnotation(rowIndex).Alignment = ContentAlignment.MiddleLeft
+        rangeTimeAnnotation(rowIndex).AnchorY = 0
+        rangeTimeAnnotation(rowIndex).X = Chart1.ChartAreas(0).AxisY.Maximum
 
-        Chart1.Annotations.Add(rangeTimeAnnotation(rowCount))
+        Chart1.Annotations.Add(rangeTimeAnnotation(rowIndex))
     End Sub
 
     Private Sub CSV_Load(ByRef csvFileName As String)
@@ -951,19 +951,19 @@ Public Class Form1
         DataGridView1.DataSource = ChartDataTBL
         Label8.Visible = False
 
-        Dim rowCount As Integer = DataGridView2.Rows.Count - 1
+        Dim rowIndex As Integer = DataGridView2.Rows.Count - 1
 
-        rangeTimeAnnotation(rowCount) = New TextAnnotation
+        rangeTimeAnnotation(rowIndex) = New TextAnnotation
 
-        rangeTimeAnnotation(rowCount).Name = "TA" & rowCount
-        rangeTimeAnnotation(rowCount).Text = ""
-        rangeTimeAnnotation(rowCount).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
-        rangeTimeAnnotation(rowCount).AxisY = Chart1.ChartAreas(0).AxisY
-        rangeTimeAnnotation(rowCount).AnchorAlignment = ContentAlignment.MiddleLeft
-        rangeTimeAnnotation(rowCount).Alignment = ContentAlignment.MiddleLeft
-        rangeTimeAnnotation(rowCount).AnchorY = 0
-        rangeTimeAnnotation(rowCount).X = Chart1.ChartAreas(0).AxisY.Maximum
-        Chart1.Annotations.Add(rangeTimeAnnotation(rowCount))
+        rangeTimeAnnotation(rowIndex).Name = "TA" & rowIndex
+        rangeTimeAnnotation(rowIndex).Text = ""
+        rangeTimeAnnotation(rowIndex).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
+        rangeTimeAnnotation(rowIndex).AxisY = Chart1.ChartAreas(0).AxisY
+        rangeTimeAnnotation(rowIndex).AnchorAlignment = ContentAlignment.MiddleLeft
+        rangeTimeAnnotation(rowIndex).Alignment = ContentAlignment.MiddleLeft
+        rangeTimeAnnotation(rowIndex).AnchorY = 0
+        rangeTimeAnnotation(rowIndex).X = Chart1.ChartAreas(0).AxisY.Maximum
+        Chart1.Annotations.Add(rangeTimeAnnotation(rowIndex))
 
     End Sub
 
@@ -1276,57 +1276,57 @@ Public Class Form1
 
         ' The grid row index also indexes the range arrays and rangeTimeAnnotation, so it must
         ' stay below 256.
-        Dim rowCount As Integer = DataGridView2.CurrentCell.RowIndex
+        Dim rowIndex As Integer = DataGridView2.CurrentCell.RowIndex
 
-        range(rowCount) = endTime - startTime
-        rangeOP(rowCount) = range_operatingTime
-        rangeOFF(rowCount) = range_offTime
-        rangeCH(rowCount) = range_changeTime
+        range(rowIndex) = endTime - startTime
+        rangeOP(rowIndex) = range_operatingTime
+        rangeOFF(rowIndex) = range_offTime
+        rangeCH(rowIndex) = range_changeTime
 
-        If Chart1.Annotations.IsUniqueName("TA" & rowCount) Then
+        If Chart1.Annotations.IsUniqueName("TA" & rowIndex) Then
             'ファイル読み込みの時と同様コード変更
 
-            rangeTimeAnnotation(rowCount) = New TextAnnotation
+            rangeTimeAnnotation(rowIndex) = New TextAnnotation
 
-            rangeTimeAnnotation(rowCount).Name = "TA" & rowCount
-            rangeTimeAnnotation(rowCount).Text = startTime.ToString("T") + "～" + endTime.ToString("T") + "の" + ControlChars.CrLf +
+            rangeTimeAnnotation(rowIndex).Name = "TA" & rowIndex
+            rangeTimeAnnotation(rowIndex).Text = startTime.ToString("T") + "～" + endTime.ToString("T") + "の" + ControlChars.CrLf +
                 "稼働時間　　" & range_operatingTime.ToString & "(" & ONrate_S + ")" + ControlChars.CrLf +
                 "停止時間　　" & range_offTime.ToString & "(" & OFFrate_S + ")" + ControlChars.CrLf +
                 "段取り時間　" & range_changeTime.ToString & "(" & CHrate_S + ")"
 
-            rangeTimeAnnotation(rowCount).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
-            rangeTimeAnnotation(rowCount).AxisY = Chart1.ChartAreas(0).AxisY
-            rangeTimeAnnotation(rowCount).AnchorAlignment = ContentAlignment.MiddleLeft
-            rangeTimeAnnotation(rowCount).Alignment = ContentAlignment.MiddleLeft
+            rangeTimeAnnotation(rowIndex).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
+            rangeTimeAnnotation(rowIndex).AxisY = Chart1.ChartAreas(0).AxisY
+            rangeTimeAnnotation(rowIndex).AnchorAlignment = ContentAlignment.MiddleLeft
+            rangeTimeAnnotation(rowIndex).Alignment = ContentAlignment.MiddleLeft
             ' The chart rows are newest first, so the bar of grid row r sits at category position
             ' Rows.Count - r, counted from 1. With 4 rows, row 0 is at position 4 and the last row
             ' at position 1.
-            rangeTimeAnnotation(rowCount).AnchorY = DataGridView2.Rows.Count - DataGridView2.CurrentCell.RowIndex
-            rangeTimeAnnotation(rowCount).X = Chart1.ChartAreas(0).AxisY.Maximum
+            rangeTimeAnnotation(rowIndex).AnchorY = DataGridView2.Rows.Count - DataGridView2.CurrentCell.RowIndex
+            rangeTimeAnnotation(rowIndex).X = Chart1.ChartAreas(0).AxisY.Maximum
 
-            Chart1.Annotations.Add(rangeTimeAnnotation(rowCount))
-        ElseIf Not Chart1.Annotations.IsUniqueName("TA" & rowCount) Then
+            Chart1.Annotations.Add(rangeTimeAnnotation(rowIndex))
+        ElseIf Not Chart1.Annotations.IsUniqueName("TA" & rowIndex) Then
             ' Annotation names must be unique within a chart, so the old annotation is removed
             ' before its replacement with the same name is added.
-            Chart1.Annotations.Remove(rangeTimeAnnotation(rowCount)) 'グラフの範囲指定の消去
+            Chart1.Annotations.Remove(rangeTimeAnnotation(rowIndex)) 'グラフの範囲指定の消去
 
 
-            rangeTimeAnnotation(rowCount) = New TextAnnotation
+            rangeTimeAnnotation(rowIndex) = New TextAnnotation
 
-            rangeTimeAnnotation(rowCount).Name = "TA" & rowCount
-            rangeTimeAnnotation(rowCount).Text = startTime.ToString("T") + "～" + endTime.ToString("T") + "の" + ControlChars.CrLf +
+            rangeTimeAnnotation(rowIndex).Name = "TA" & rowIndex
+            rangeTimeAnnotation(rowIndex).Text = startTime.ToString("T") + "～" + endTime.ToString("T") + "の" + ControlChars.CrLf +
                 "稼働時間　　" & range_operatingTime.ToString & "(" & ONrate_S + ")" + ControlChars.CrLf +
                 "停止時間　　" & range_offTime.ToString & "(" & OFFrate_S + ")" + ControlChars.CrLf +
                 "段取り時間　" & range_changeTime.ToString & "(" & CHrate_S + ")"
 
-            rangeTimeAnnotation(rowCount).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
-            rangeTimeAnnotation(rowCount).AxisY = Chart1.ChartAreas(0).AxisY
-            rangeTimeAnnotation(rowCount).AnchorAlignment = ContentAlignment.MiddleLeft
-            rangeTimeAnnotation(rowCount).Alignment = ContentAlignment.MiddleLeft
-            rangeTimeAnnotation(rowCount).AnchorY = DataGridView2.Rows.Count - DataGridView2.CurrentCell.RowIndex
-            rangeTimeAnnotation(rowCount).X = Chart1.ChartAreas(0).AxisY.Maximum
+            rangeTimeAnnotation(rowIndex).AxisX = Chart1.ChartAreas(0).AxisX '相対的な基準となるAxis*であり固定化された座標でない
+            rangeTimeAnnotation(rowIndex).AxisY = Chart1.ChartAreas(0).AxisY
+            rangeTimeAnnotation(rowIndex).AnchorAlignment = ContentAlignment.MiddleLeft
+            rangeTimeAnnotation(rowIndex).Alignment = ContentAlignment.MiddleLeft
+            rangeTimeAnnotation(rowIndex).AnchorY = DataGridView2.Rows.Count - DataGridView2.CurrentCell.RowIndex
+            rangeTimeAnnotation(rowIndex).X = Chart1.ChartAreas(0).AxisY.Maximum
 
-            Chart1.Annotations.Add(rangeTimeAnnotation(rowCount))
+            Chart1.Annotations.Add(rangeTimeAnnotation(rowIndex))
         End If
 
     End Sub
@@ -1361,17 +1361,17 @@ Public Class Form1
             Exit Sub
         End If
 
-        Dim rowCount As Integer = DataGridView2.CurrentCell.RowIndex
+        Dim rowIndex As Integer = DataGridView2.CurrentCell.RowIndex
 
-        If Chart1.Annotations.IsUniqueName("TA" & rowCount) Then
+        If Chart1.Annotations.IsUniqueName("TA" & rowIndex) Then
             Exit Sub
-        ElseIf Not Chart1.Annotations.IsUniqueName("TA" & rowCount) Then
-            Chart1.Annotations.Remove(rangeTimeAnnotation(rowCount)) 'グラフの範囲指定の消去
+        ElseIf Not Chart1.Annotations.IsUniqueName("TA" & rowIndex) Then
+            Chart1.Annotations.Remove(rangeTimeAnnotation(rowIndex)) 'グラフの範囲指定の消去
             ' Clears the stored range for this row along with its annotation.
-            range(rowCount) = TimeSpan.Parse(0)
-            rangeOP(rowCount) = TimeSpan.Parse(0)
-            rangeOFF(rowCount) = TimeSpan.Parse(0)
-            rangeCH(rowCount) = TimeSpan.Parse(0)
+            range(rowIndex) = TimeSpan.Parse(0)
+            rangeOP(rowIndex) = TimeSpan.Parse(0)
+            rangeOFF(rowIndex) = TimeSpan.Parse(0)
+            rangeCH(rowIndex) = TimeSpan.Parse(0)
         End If
     End Sub
     Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
