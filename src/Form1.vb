@@ -27,12 +27,9 @@ Public Class Form1
     Public csvdata_container As New CSV_Data_Container
     Public startTime As New DateTime
     Public endTime As New DateTime
-    ''' <summary>
-    ''' TimeSpan.Parse(0) turns 0 into "0", which parses as zero days, that is, TimeSpan.Zero.
-    ''' </summary>
-    Public range_operatingTime As TimeSpan = TimeSpan.Parse(0)
-    Public range_offTime As TimeSpan = TimeSpan.Parse(0)
-    Public range_changeTime As TimeSpan = TimeSpan.Parse(0)
+    Public range_operatingTime As TimeSpan = TimeSpan.Zero
+    Public range_offTime As TimeSpan = TimeSpan.Zero
+    Public range_changeTime As TimeSpan = TimeSpan.Zero
 
     Private dialog_flag As Boolean = True
     Public chartAreaMax As Double = 1 'グラフの縦軸の最大値
@@ -1195,9 +1192,9 @@ Public Class Form1
     ''' 各レコードは次に記録のある時刻まで続く。行もデータもないときは3つとも0になる。
     ''' </summary>
     Private Sub rangeTime()
-        range_operatingTime = TimeSpan.Parse(0)
-        range_offTime = TimeSpan.Parse(0)
-        range_changeTime = TimeSpan.Parse(0)
+        range_operatingTime = TimeSpan.Zero
+        range_offTime = TimeSpan.Zero
+        range_changeTime = TimeSpan.Zero
 
         If DataGridView2.CurrentRow Is Nothing Then
             Exit Sub
@@ -1368,10 +1365,10 @@ Public Class Form1
         ElseIf Not Chart1.Annotations.IsUniqueName("TA" & rowIndex) Then
             Chart1.Annotations.Remove(rangeTimeAnnotation(rowIndex)) 'グラフの範囲指定の消去
             ' Clears the stored range for this row along with its annotation.
-            range(rowIndex) = TimeSpan.Parse(0)
-            rangeOP(rowIndex) = TimeSpan.Parse(0)
-            rangeOFF(rowIndex) = TimeSpan.Parse(0)
-            rangeCH(rowIndex) = TimeSpan.Parse(0)
+            range(rowIndex) = TimeSpan.Zero
+            rangeOP(rowIndex) = TimeSpan.Zero
+            rangeOFF(rowIndex) = TimeSpan.Zero
+            rangeCH(rowIndex) = TimeSpan.Zero
         End If
     End Sub
     Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
