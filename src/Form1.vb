@@ -967,7 +967,6 @@ Public Class Form1
 
     Public Sub CHART_generate()
 
-        Dim timeTBL = ChartTimeTBL
         With Chart1
 
             .Series.Clear()
@@ -975,22 +974,22 @@ Public Class Form1
 
             ' Series are built for columns 1 to 801 (NoData and Time1 to Time800). Column 0 is the
             ' category label.
-            Dim column_count As Integer = timeTBL.Columns.Count - 1
+            Dim column_count As Integer = ChartTimeTBL.Columns.Count - 1
             Dim wkColName As String
             Dim col As Integer
             For col = 1 To column_count
-                wkColName = timeTBL.Columns(col).ToString
+                wkColName = ChartTimeTBL.Columns(col).ToString
                 .Series.Add(wkColName)
             Next
 
             Dim row As Integer
-            For row = 0 To timeTBL.Rows.Count - 1
+            For row = 0 To ChartTimeTBL.Rows.Count - 1
                 For col = 1 To column_count
-                    wkColName = timeTBL.Columns(col).ToString
+                    wkColName = ChartTimeTBL.Columns(col).ToString
                     .Series(wkColName).ChartType = DataVisualization.Charting.SeriesChartType.StackedBar
                     .Series(wkColName).XValueType = ChartValueType.String
 
-                    .Series(wkColName).Points.AddXY(timeTBL.Rows(row)(0).ToString, timeTBL.Rows(row)(col))
+                    .Series(wkColName).Points.AddXY(ChartTimeTBL.Rows(row)(0).ToString, ChartTimeTBL.Rows(row)(col))
 
                     ' Point index equals row because every series receives exactly one point per
                     ' table row, in the same order.
@@ -1007,7 +1006,7 @@ Public Class Form1
             Next
 
             For i = 1 To column_count
-                Dim wkColName2 As String = timeTBL.Columns(i).ToString
+                Dim wkColName2 As String = ChartTimeTBL.Columns(i).ToString
                 .Series(wkColName2).YValueType = ChartValueType.Time
             Next
 
