@@ -739,9 +739,9 @@ Public Class Form1
             loadedrowcount = loadedrowcount + 1
         Next column
 
-        Dim onTimeList As TimeSpan() = New TimeSpan(800) {}
-        Dim offTimeList As TimeSpan() = New TimeSpan(800) {}
-        Dim changeTimeList As TimeSpan() = New TimeSpan(800) {}
+        Dim onTimeList As TimeSpan() = New TimeSpan(MAX_DATA_SIZE) {}
+        Dim offTimeList As TimeSpan() = New TimeSpan(MAX_DATA_SIZE) {}
+        Dim changeTimeList As TimeSpan() = New TimeSpan(MAX_DATA_SIZE) {}
         ' Count() is the length but is used here as the upper bound, so each array gets one extra
         ' slot for the prepended NoData entry.
         Dim addTimeList As DateTime() = New DateTime(dTime.Count()) {}

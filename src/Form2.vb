@@ -84,7 +84,7 @@ Public Class Form2
 
             ' The time table must have series Time4 through Time800 and NoData, or these name
             ' lookups fail. Only the first three series are shown in the legend.
-            For k = 4 To 800
+            For k = 4 To Form1.MAX_DATA_SIZE
                 .Series("Time" & k.ToString).IsVisibleInLegend = False
             Next
 
@@ -112,7 +112,7 @@ Public Class Form2
 
         'Form1のChartからChartへアノーテーションコピー
         Chart1.Annotations.Clear()
-        For j = 0 To 255
+        For j = 0 To Form1.MAX_CSV_DATA_SIZE
             ' IsUniqueName returns True when Form1's chart has no annotation with that name, so
             ' only existing TA labels are copied.
             If Form1.Chart1.Annotations.IsUniqueName("TA" & j) = True Then
