@@ -18,8 +18,8 @@ Public Class Form2
         Dim ChartStateTBL As DataTable = Form1.ChartStateTBL
         Dim i, j, k, l As Integer
         Dim strSer As String
-        Dim ogmn As DataVisualization.Charting.AxisScaleView
-        Dim ogB As DataVisualization.Charting.AxisScrollBar
+        Dim scaleView As DataVisualization.Charting.AxisScaleView
+        Dim scrollBar As DataVisualization.Charting.AxisScrollBar
 
 
         With Chart1
@@ -93,18 +93,18 @@ Public Class Form2
             ' With more than 7 rows, only 5 categories are shown at a time, starting at position
             ' 1, and the rest scroll.
             If Form1.DataGridView2.Rows.Count > 7 Then
-                ogmn = Chart1.ChartAreas(0).AxisX.ScaleView
-                ogmn.SmallScrollSize = 1
-                ogmn.Position = 1
-                ogmn.Size = 5
+                scaleView = Chart1.ChartAreas(0).AxisX.ScaleView
+                scaleView.SmallScrollSize = 1
+                scaleView.Position = 1
+                scaleView.Size = 5
 
-                ogB = Chart1.ChartAreas(0).AxisX.ScrollBar
-                ogB.Size = SystemInformation.VerticalScrollBarWidth
-                ogB.ButtonStyle = DataVisualization.Charting.ScrollBarButtonStyles.All
-                ogB.IsPositionedInside = True
-                ogB.BackColor = Color.White
-                ogB.ButtonColor = Color.FromArgb(70, Color.Silver)
-                ogB.LineColor = Color.Black
+                scrollBar = Chart1.ChartAreas(0).AxisX.ScrollBar
+                scrollBar.Size = SystemInformation.VerticalScrollBarWidth
+                scrollBar.ButtonStyle = DataVisualization.Charting.ScrollBarButtonStyles.All
+                scrollBar.IsPositionedInside = True
+                scrollBar.BackColor = Color.White
+                scrollBar.ButtonColor = Color.FromArgb(70, Color.Silver)
+                scrollBar.LineColor = Color.Black
             End If
 
         End With
