@@ -20,7 +20,7 @@ Public Class Form6
 
         ' TimeSpan elements start at zero, so a unit with no matching rows gets zero in every
         ' series.
-        Dim standby_Time(ChartUnitList.Count - 1), down_Time(ChartUnitList.Count - 1), operating_Time(ChartUnitList.Count - 1) As TimeSpan
+        Dim setup_Time(ChartUnitList.Count - 1), down_Time(ChartUnitList.Count - 1), operating_Time(ChartUnitList.Count - 1) As TimeSpan
         For i = 0 To ChartUnitList.Count - 1
             For j = 0 To Form1.ExChartTBL.Rows.Count - 1
 
@@ -29,7 +29,7 @@ Public Class Form6
                     ' load.
                     operating_Time(i) = operating_Time(i) + TimeSpan.Parse(Form1.ExChartTBL.Rows(j).Item(2))
                     down_Time(i) = down_Time(i) + TimeSpan.Parse(Form1.ExChartTBL.Rows(j).Item(3))
-                    standby_Time(i) = standby_Time(i) + TimeSpan.Parse(Form1.ExChartTBL.Rows(j).Item(4))
+                    setup_Time(i) = setup_Time(i) + TimeSpan.Parse(Form1.ExChartTBL.Rows(j).Item(4))
                 End If
             Next
 
@@ -58,7 +58,7 @@ Public Class Form6
             ' the bar, but the labels show the hours.
             Me.Chart1.Series("稼働時間").Points.AddXY(ChartUnitList(i), operating_Time(i).TotalHours)
             Me.Chart1.Series("停止時間").Points.AddXY(ChartUnitList(i), down_Time(i).TotalHours)
-            Me.Chart1.Series("段取り時間").Points.AddXY(ChartUnitList(i), standby_Time(i).TotalHours)
+            Me.Chart1.Series("段取り時間").Points.AddXY(ChartUnitList(i), setup_Time(i).TotalHours)
         Next
 
         Me.Chart1.Series("稼働時間").Color = Form1.OP_Color

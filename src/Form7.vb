@@ -18,7 +18,7 @@ Public Class Form7
             End If
         Next
 
-        Dim TotalTime_December(UnitList.Count - 1), TotalTime_January(UnitList.Count - 1), TotalTime_February(UnitList.Count - 1) As TimeSpan
+        Dim operationTime(UnitList.Count - 1), suspendTime(UnitList.Count - 1), setupTime(UnitList.Count - 1) As TimeSpan
 
         ''Form1に定義してある表をグラフ化
         ''P/Nをユニットの数だけ回す
@@ -29,9 +29,9 @@ Public Class Form7
                 If Form1.ExChartTBL.Rows(Num_Date).Item(1) = UnitList(Num_Unit) Then
                     ' If a cell in columns 2 to 4 cannot be parsed by TimeSpan.Parse, the whole
                     ' load stops with an exception.
-                    TotalTime_December(Num_Unit) += TimeSpan.Parse(Form1.ExChartTBL.Rows(Num_Date).Item(2))
-                    TotalTime_January(Num_Unit) += TimeSpan.Parse(Form1.ExChartTBL.Rows(Num_Date).Item(3))
-                    TotalTime_February(Num_Unit) += TimeSpan.Parse(Form1.ExChartTBL.Rows(Num_Date).Item(4))
+                    operationTime(Num_Unit) += TimeSpan.Parse(Form1.ExChartTBL.Rows(Num_Date).Item(2))
+                    suspendTime(Num_Unit) += TimeSpan.Parse(Form1.ExChartTBL.Rows(Num_Date).Item(3))
+                    setupTime(Num_Unit) += TimeSpan.Parse(Form1.ExChartTBL.Rows(Num_Date).Item(4))
                 End If
             Next
         Next
@@ -54,7 +54,7 @@ Public Class Form7
             Chart1.Series(UnitList(Num_Unit) & "稼働時間").ChartType = DataVisualization.Charting.SeriesChartType.Line
             Chart1.Series(UnitList(Num_Unit) & "稼働時間").BorderWidth = 10
 
-            ''12月の稼働時間をプロット
+            ''日付別の稼働時間をプロット
             For Num_Date As Integer = 0 To Form1.ExChartTBL.Rows.Count - 1
                 ''もし一致の名前が見つかり加算されたら
                 If Form1.ExChartTBL.Rows(Num_Date).Item(1) = UnitList(Num_Unit) Then

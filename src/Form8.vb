@@ -17,15 +17,15 @@ Public Class Form8
         Next
 
         '配列総計算
-        Dim ChartHOPT(ChartUnitName.Count - 1) As TimeSpan
-        Dim ChartHNOPT(ChartUnitName.Count - 1) As TimeSpan
-        Dim ChartHCT(ChartUnitName.Count - 1) As TimeSpan
+        Dim operationTime(ChartUnitName.Count - 1) As TimeSpan
+        Dim suspendTime(ChartUnitName.Count - 1) As TimeSpan
+        Dim setupTime(ChartUnitName.Count - 1) As TimeSpan
         For j As Integer = 0 To ChartUnitName.Count - 1
             For m As Integer = 0 To Form1.ExChartTBL.Rows.Count - 1
                 If (Form1.ExChartTBL.Rows(m).Item(1) = ChartUnitName(j)) Then
-                    ChartHOPT(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(2))
-                    ChartHNOPT(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(3))
-                    ChartHCT(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(4))
+                    operationTime(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(2))
+                    suspendTime(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(3))
+                    setupTime(j) += TimeSpan.Parse(Form1.ExChartTBL.Rows(m).Item(4))
                 End If
             Next
         Next
