@@ -86,7 +86,7 @@ Public Class Form1
     Public rangeOFF(MAX_CSV_DATA_SIZE) As TimeSpan '範囲時間指定(停止時間)
     Public rangeCH(MAX_CSV_DATA_SIZE) As TimeSpan '範囲時間指定(段取り時間)
 
-    Private Sub DataGridView1_CollumnAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView1.ColumnAdded
+    Private Sub DataGridView1_ColumnAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView1.ColumnAdded
         e.Column.FillWeight = 20
     End Sub 'データグリッドビューに自動追加されたcolumnは、自動でcolumn幅が調整されるので1に指定(1だったら小さいから20とか指定するかも）
 
