@@ -146,7 +146,7 @@ Public Class JobsTests
         Assert.Equal(TimeSpan.Parse("03:30:00"), main.range_operatingTime)
     End Sub
 
-    ' Also the range issue's deletion case: the row that is left measures its own file.
+    ' The row that is left measures its own file.
     <Fact>
     Public Sub DeletingARowRemovesItsBarTotalsAndRecords()
         Dim main As Form1 = OpenMainWindow()
